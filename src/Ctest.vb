@@ -16,7 +16,7 @@ Public Class Ctest
         Dim nview As String
         Dim rip As String
         ' Timeout is in milliseconds. If the text is not numeric, CInt throws and Scan returns
-        ' Nothing.
+        ' the address with the error.
         Dim timeout As String = Form1.TextBox7.Text
         rip = "REPLY"
         Try
@@ -46,7 +46,8 @@ Public Class Ctest
             result = str1 & "." & str2 & "." & str3 & "." & str4 & vbTab & nview & vbTab & hostNameText
 
             Return result
-        Catch
+        Catch ex As Exception
+            Return str1 & "." & str2 & "." & str3 & "." & str4 & vbTab & "ERROR: " & ex.Message
         End Try
     End Function
 
@@ -56,7 +57,7 @@ Public Class Ctest
         Try
             If goahead Then
                 result = System.Net.Dns.GetHostEntry(str1 & "." & str2 & "." & str3 & "." & str4).HostName 'IF IP IS REPLY,OBTAIN HOSTNAME
-                ' GetHostEntry hands back the address itself when no name resolves.
+                ' GetHostEntry hands back the address itself, or throws, when no name resolves.
                 If result = str1 & "." & str2 & "." & str3 & "." & str4 Then 'NO HOSTNAME FOR THE REPLY IP
                     result = "Not Available"
                 End If
@@ -65,6 +66,7 @@ Public Class Ctest
                 result = "Not Available"
             End If
         Catch
+            result = "Not Available"
         End Try
         Return result
     End Function

@@ -26,8 +26,8 @@ Public Class ScanTests
     End Sub
 
     <Fact>
-    Sub ScanReturnsNothingForANonNumericTimeout()
+    Sub ScanReportsTheErrorForANonNumericTimeout()
         FreeIPScanner_1.My.MyProject.Forms.Form1.TextBox7.Text = "abc"
-        Assert.Null(New Ctest().Scan(False, "127", "0", "0", "1"))
+        Assert.StartsWith("127.0.0.1" & vbTab & "ERROR: ", New Ctest().Scan(False, "127", "0", "0", "1"))
     End Sub
 End Class
