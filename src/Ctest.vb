@@ -14,14 +14,12 @@ Public Class Ctest
         Dim hostNameText As String = ""
         Dim result
         Dim nview As String
-        Dim rip As String
         ' Timeout is in milliseconds. If the text is not numeric, CInt throws and Scan returns
         ' the address with the error.
         Dim timeout As String = Form1.TextBox7.Text
-        rip = "REPLY"
         Try
             If My.Computer.Network.Ping(str1 & "." & str2 & "." & str3 & "." & str4, CInt(timeout)) Then 'PING SUCCESSFUL,ENABLE SCANNING HOSTNAME
-                nview = rip.PadRight(15)
+                nview = "REPLY".PadRight(15)
                 ' Must be set before the hostname call, which reads this flag instead of pinging
                 ' again.
                 goahead = True
