@@ -13,13 +13,13 @@ Public Class Ctest
     Public Function Scan(ByRef HN As Boolean, ByRef str1 As String, ByRef str2 As String, ByRef str3 As String, ByRef str4 As String)
         Dim hostNameText As String = ""
         Dim result
-        Dim nview As String
+        Dim replyText As String
         ' Timeout is in milliseconds. If the text is not numeric, CInt throws and Scan returns
         ' the address with the error.
         Dim timeout As String = Form1.TextBox7.Text
         Try
             If My.Computer.Network.Ping(str1 & "." & str2 & "." & str3 & "." & str4, CInt(timeout)) Then 'PING SUCCESSFUL,ENABLE SCANNING HOSTNAME
-                nview = "REPLY".PadRight(15)
+                replyText = "REPLY".PadRight(15)
                 ' Must be set before the hostname call, which reads this flag instead of pinging
                 ' again.
                 goahead = True
@@ -27,7 +27,7 @@ Public Class Ctest
                     hostname(hostNameText, str1, str2, str3, str4)
                 End If
             Else
-                nview = "NO REPLY" 'PING UNSUCCESSFUL,DISABLE SCANNING HOSTNAME
+                replyText = "NO REPLY" 'PING UNSUCCESSFUL,DISABLE SCANNING HOSTNAME
                 goahead = False
             End If
 
@@ -41,7 +41,7 @@ Public Class Ctest
             End If
 
 
-            result = str1 & "." & str2 & "." & str3 & "." & str4 & vbTab & nview & vbTab & hostNameText
+            result = str1 & "." & str2 & "." & str3 & "." & str4 & vbTab & replyText & vbTab & hostNameText
 
             Return result
         Catch ex As Exception
